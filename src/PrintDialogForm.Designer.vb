@@ -125,7 +125,7 @@ Partial Class PrintDialogForm
         '
         Me.label6.Location = New System.Drawing.Point(165, 52)
         Me.label6.Name = "label6"
-        Me.label6.Size = New System.Drawing.Size(85, 12)
+        Me.label6.Size = New System.Drawing.Size(85, 14)
         Me.label6.TabIndex = 4
         Me.label6.Text = "from"
         Me.label6.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
@@ -155,7 +155,7 @@ Partial Class PrintDialogForm
         '
         Me.label5.Location = New System.Drawing.Point(165, 78)
         Me.label5.Name = "label5"
-        Me.label5.Size = New System.Drawing.Size(85, 12)
+        Me.label5.Size = New System.Drawing.Size(85, 14)
         Me.label5.TabIndex = 7
         Me.label5.Text = "to"
         Me.label5.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
@@ -174,7 +174,7 @@ Partial Class PrintDialogForm
         '
         Me.label4.Location = New System.Drawing.Point(20, 25)
         Me.label4.Name = "label4"
-        Me.label4.Size = New System.Drawing.Size(105, 12)
+        Me.label4.Size = New System.Drawing.Size(105, 14)
         Me.label4.TabIndex = 0
         Me.label4.Text = "Number of copies:"
         Me.label4.TextAlign = System.Drawing.ContentAlignment.MiddleRight
@@ -283,7 +283,7 @@ Partial Class PrintDialogForm
         '
         Me.label17.Location = New System.Drawing.Point(20, 25)
         Me.label17.Name = "label17"
-        Me.label17.Size = New System.Drawing.Size(70, 12)
+        Me.label17.Size = New System.Drawing.Size(70, 14)
         Me.label17.TabIndex = 0
         Me.label17.Text = "Name:"
         '
@@ -291,7 +291,7 @@ Partial Class PrintDialogForm
         '
         Me.label18.Location = New System.Drawing.Point(20, 48)
         Me.label18.Name = "label18"
-        Me.label18.Size = New System.Drawing.Size(70, 12)
+        Me.label18.Size = New System.Drawing.Size(70, 14)
         Me.label18.TabIndex = 2
         Me.label18.Text = "Status:"
         '
@@ -339,7 +339,7 @@ Partial Class PrintDialogForm
         '
         Me.label9.Location = New System.Drawing.Point(20, 63)
         Me.label9.Name = "label9"
-        Me.label9.Size = New System.Drawing.Size(70, 12)
+        Me.label9.Size = New System.Drawing.Size(70, 14)
         Me.label9.TabIndex = 4
         Me.label9.Text = "Paper:"
         '
@@ -347,7 +347,7 @@ Partial Class PrintDialogForm
         '
         Me.label10.Location = New System.Drawing.Point(20, 78)
         Me.label10.Name = "label10"
-        Me.label10.Size = New System.Drawing.Size(70, 12)
+        Me.label10.Size = New System.Drawing.Size(70, 14)
         Me.label10.TabIndex = 6
         Me.label10.Text = "Paper size:"
         '
@@ -355,7 +355,7 @@ Partial Class PrintDialogForm
         '
         Me.label11.Location = New System.Drawing.Point(20, 93)
         Me.label11.Name = "label11"
-        Me.label11.Size = New System.Drawing.Size(70, 12)
+        Me.label11.Size = New System.Drawing.Size(70, 14)
         Me.label11.TabIndex = 8
         Me.label11.Text = ""
         '
@@ -363,28 +363,28 @@ Partial Class PrintDialogForm
         '
         Me.labelPaper.Location = New System.Drawing.Point(95, 63)
         Me.labelPaper.Name = "labelPaper"
-        Me.labelPaper.Size = New System.Drawing.Size(355, 12)
+        Me.labelPaper.Size = New System.Drawing.Size(355, 14)
         Me.labelPaper.TabIndex = 5
         '
         'labelPaperSize
         '
         Me.labelPaperSize.Location = New System.Drawing.Point(95, 93)
         Me.labelPaperSize.Name = "labelPaperSize"
-        Me.labelPaperSize.Size = New System.Drawing.Size(245, 12)
+        Me.labelPaperSize.Size = New System.Drawing.Size(245, 14)
         Me.labelPaperSize.TabIndex = 9
         '
         'labelPrintSize
         '
         Me.labelPrintSize.Location = New System.Drawing.Point(95, 78)
         Me.labelPrintSize.Name = "labelPrintSize"
-        Me.labelPrintSize.Size = New System.Drawing.Size(355, 12)
+        Me.labelPrintSize.Size = New System.Drawing.Size(355, 14)
         Me.labelPrintSize.TabIndex = 7
         '
         'labelLocation
         '
         Me.labelLocation.Location = New System.Drawing.Point(95, 48)
         Me.labelLocation.Name = "labelLocation"
-        Me.labelLocation.Size = New System.Drawing.Size(355, 12)
+        Me.labelLocation.Size = New System.Drawing.Size(355, 14)
         Me.labelLocation.TabIndex = 3
         '
         'buttonCancel
