@@ -24,7 +24,7 @@ Public Class PrintPreviewControl
     Friend currentPage As Integer = 1
     Friend zoom As Single = 1.0F
     Private containerFormTitle As String
-    Private printerSettings As New PrinterSettings()
+    Private settings As New PrinterSettings()
     ' The page that the print document prints next, and the last one it prints.
     Private printPage As Integer
     Private printLastPage As Integer
@@ -162,30 +162,31 @@ Public Class PrintPreviewControl
     ''' Print: the print setting dialog chooses the printer, pages and copies; Close prints nothing.
     ''' </summary>
     Private Sub buttonPrint_Click(ByVal sender As Object, ByVal e As EventArgs) Handles buttonPrint.Click
-        Dim dialog As New PrintDialogForm(printerSettings, pageCount, currentPage)
-        If dialog.ShowDialog(FindForm()) <> DialogResult.OK Then
-            Return
-        End If
+        Using dialog As New PrintDialogForm(settings, pageCount, currentPage)
+            If dialog.ShowDialog(FindForm()) <> DialogResult.OK Then
+                Return
+            End If
+        End Using
 
-        If printerSettings.PrintRange = PrintRange.AllPages Then
+        If settings.PrintRange = PrintRange.AllPages Then
             printPage = 1
             printLastPage = pageCount
         Else
-            printPage = printerSettings.FromPage
-            printLastPage = printerSettings.ToPage
+            printPage = settings.FromPage
+            printLastPage = settings.ToPage
         End If
 
         ' Nothing else asks for the name of the file to print to.
-        If printerSettings.PrintToFile Then
+        If settings.PrintToFile Then
             Dim fileDialog As New SaveFileDialog()
             If fileDialog.ShowDialog(FindForm()) <> DialogResult.OK Then
                 Return
             End If
-            printerSettings.PrintFileName = fileDialog.FileName
+            settings.PrintFileName = fileDialog.FileName
         End If
 
         Dim document As New PrintDocument()
-        document.PrinterSettings = printerSettings
+        document.PrinterSettings = settings
         AddHandler document.PrintPage, AddressOf document_PrintPage
         document.Print()
     End Sub 'buttonPrint_Click
