@@ -70,15 +70,14 @@ int GetPrivateProfileString(const char *section, const char *key, const char *de
             break;
         }
     }
-    if (size <= 0) {
-        if (f) fclose(f);
-        return 0;
+    n = 0;
+    if (size > 0) {
+        n = (int)strlen(found);
+        if (n > size - 1)
+            n = size - 1;
+        memmove(buffer, found, n);
+        buffer[n] = '\0';
     }
-    n = (int)strlen(found);
-    if (n > size - 1)
-        n = size - 1;
-    memmove(buffer, found, n);
-    buffer[n] = '\0';
     if (f) fclose(f);
     return n;
 }
