@@ -159,12 +159,13 @@ Public NotInheritable Class PrintDialogForm
             Case &H40
                 statusText = TorvaVo.SR.PrintSettingDialog_PaperProblem()
             Case &H80
-                statusText = TorvaVo.SR.PrintSettingDialog_IOActive()
+                statusText = TorvaVo.SR.PrintSettingDialog_PrinterOffLine()
             Case &H100
-                statusText = TorvaVo.SR.PrintSettingDialog_Busy()
+                statusText = TorvaVo.SR.PrintSettingDialog_IOActive()
             Case &H200
-                statusText = TorvaVo.SR.PrintSettingDialog_Printing()
+                statusText = TorvaVo.SR.PrintSettingDialog_Busy()
             Case &H400
+                statusText = TorvaVo.SR.PrintSettingDialog_Printing()
             Case &H800
                 statusText = TorvaVo.SR.PrintSettingDialog_Initializing()
             Case &H1000

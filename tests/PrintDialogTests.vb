@@ -33,6 +33,28 @@ Public Class PrintDialogTests
     End Sub
 
     <Fact>
+    Public Sub PrintingPrinterShowsItsStatus()
+        ' A job whose printer cannot be reached keeps Draft printing until it is cancelled.
+        RunShell("lpadmin -p Draft -v socket://localhost:9 && lp -d Draft -o raw /etc/hostname && until lpstat -p Draft | grep -q printing; do sleep 1; done")
+        Dim status As String = Nothing
+        Try
+            OpenDialog(New PrinterSettings(),
+                Sub(dialog)
+                    Find(Of ComboBox)(dialog, "comboPrinterName").SelectedIndex = 0
+                    status = Find(Of Label)(dialog, "labelLocation").Text
+                    Find(Of Button)(dialog, "buttonCancel").PerformClick()
+                End Sub)
+        Finally
+            RunShell("cancel -a Draft; lpadmin -p Draft -v cups-pdf:/")
+        End Try
+        Assert.Equal(TorvaVo.SR.PrintSettingDialog_Printing(), status)
+    End Sub
+
+    Private Shared Sub RunShell(ByVal command As String)
+        Process.Start("sh", "-c """ + command + """").WaitForExit()
+    End Sub
+
+    <Fact>
     Public Sub GoodRangeWritesTheSettingsAndTheNextDialogRestoresThePrinter()
         Dim settings As New PrinterSettings()
         Dim collateEnabled As Boolean, collatePicture As Boolean
