@@ -390,11 +390,14 @@ Public NotInheritable Class PrintDialogForm
         start.FileName = systemPath + "\rundll32.exe"
         start.Arguments = "printui.dll,PrintUIEntry /e /n" + QuoteArgument(settings.PrinterName)
 
-        Dim p As Process = New Process()
-        p.StartInfo = start
-        p.Start()
-
-        Cursor = Cursors.Default
+        Try
+            Using p As Process = New Process()
+                p.StartInfo = start
+                p.Start()
+            End Using
+        Finally
+            Cursor = Cursors.Default
+        End Try
     End Sub 'buttonProperty_Click
 
     ''' <summary>
