@@ -1,10 +1,6 @@
 Public Class PrintTests
     Inherits IniCleanup
 
-    Private Shared Function IsWarning(ByVal shown As Form) As Boolean
-        Return shown.Text = TorvaVo.SR.Common_WarningTitle()
-    End Function
-
     ' Prints from the preview's toolbar; chooses in the print setting dialog, then presses the button.
     Private Shared Function PrintFromToolbar(ByVal choose As Action(Of PrintDialogForm), ByVal button As String) As List(Of Integer)
         Dim printed As New List(Of Integer)
