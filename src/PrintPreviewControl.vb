@@ -178,17 +178,19 @@ Public Class PrintPreviewControl
 
         ' Nothing else asks for the name of the file to print to.
         If settings.PrintToFile Then
-            Dim fileDialog As New SaveFileDialog()
-            If fileDialog.ShowDialog(FindForm()) <> DialogResult.OK Then
-                Return
-            End If
-            settings.PrintFileName = fileDialog.FileName
+            Using fileDialog As New SaveFileDialog()
+                If fileDialog.ShowDialog(FindForm()) <> DialogResult.OK Then
+                    Return
+                End If
+                settings.PrintFileName = fileDialog.FileName
+            End Using
         End If
 
-        Dim document As New PrintDocument()
-        document.PrinterSettings = settings
-        AddHandler document.PrintPage, AddressOf document_PrintPage
-        document.Print()
+        Using document As New PrintDocument()
+            document.PrinterSettings = settings
+            AddHandler document.PrintPage, AddressOf document_PrintPage
+            document.Print()
+        End Using
     End Sub 'buttonPrint_Click
 
     Private Sub document_PrintPage(ByVal sender As Object, ByVal e As System.Drawing.Printing.PrintPageEventArgs)
