@@ -2,7 +2,7 @@ Namespace TorvaVo
 
     ''' <summary>
     ''' The texts of the print setting dialog, read from the strings resource for the culture
-    ''' that Resources2 is set to.
+    ''' that Resources is set to.
     ''' </summary>
     Friend NotInheritable Class SR
 
@@ -10,7 +10,7 @@ Namespace TorvaVo
         End Sub
 
         Private Shared Function GetText(ByVal name As String) As String
-            Return Resources2.GetResourceManager().GetString(name, Resources2.GetCulture())
+            Return Resources.GetResourceManager().GetString(name, Resources.GetCulture())
         End Function 'GetText
 
         Public Shared Function Common_One() As String

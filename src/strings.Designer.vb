@@ -4,7 +4,7 @@
 <Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Resources.Tools.StronglyTypedResourceBuilder", "4.0.0.0"), _
  Global.System.Diagnostics.DebuggerNonUserCodeAttribute(), _
  Global.Microsoft.VisualBasic.HideModuleNameAttribute()> _
-Friend Module Resources2
+Friend Module Resources
     
     Private resourceMan As Global.System.Resources.ResourceManager
     
@@ -17,7 +17,7 @@ Friend Module Resources2
         If Object.ReferenceEquals(resourceMan, Nothing) Then
             ' This base name must match the embedded resource's name, or lookups throw when first
             ' used.
-            Dim temp As Global.System.Resources.ResourceManager = New Global.System.Resources.ResourceManager("BelteLin_SE.strings", GetType(Resources2).Assembly)
+            Dim temp As Global.System.Resources.ResourceManager = New Global.System.Resources.ResourceManager("BelteLin_SE.strings", GetType(Resources).Assembly)
             resourceMan = temp
         End If
         Return resourceMan
