@@ -13,11 +13,11 @@ Partial Class PrintDialogForm
     Private label4 As System.Windows.Forms.Label
     Private WithEvents checkCollate As System.Windows.Forms.CheckBox
     Private groupBox2 As System.Windows.Forms.GroupBox
-    Private radioPortR0 As System.Windows.Forms.RadioButton
-    Private picturePortR0 As System.Windows.Forms.PictureBox
+    Private radioSomePages As System.Windows.Forms.RadioButton
+    Private pictureUncollated As System.Windows.Forms.PictureBox
     Private groupBox4 As System.Windows.Forms.GroupBox
     Private WithEvents numericCopies As System.Windows.Forms.NumericUpDown
-    Private picturePortM90 As System.Windows.Forms.PictureBox
+    Private pictureCollated As System.Windows.Forms.PictureBox
     Private WithEvents comboPrinterName As System.Windows.Forms.ComboBox
     Private label17 As System.Windows.Forms.Label
     Private label18 As System.Windows.Forms.Label
@@ -27,10 +27,10 @@ Partial Class PrintDialogForm
     Private label9 As System.Windows.Forms.Label
     Private label10 As System.Windows.Forms.Label
     Private label11 As System.Windows.Forms.Label
-    Private labelPaper As System.Windows.Forms.Label
-    Private labelPaperSize As System.Windows.Forms.Label
-    Private labelPrintSize As System.Windows.Forms.Label
-    Private labelLocation As System.Windows.Forms.Label
+    Private labelDriver As System.Windows.Forms.Label
+    Private labelComment As System.Windows.Forms.Label
+    Private labelPort As System.Windows.Forms.Label
+    Private labelStatus As System.Windows.Forms.Label
     Private buttonCancel As System.Windows.Forms.Button
     Private WithEvents radioCurrentPage As System.Windows.Forms.RadioButton
 
@@ -66,11 +66,11 @@ Partial Class PrintDialogForm
         Me.checkCollate = New System.Windows.Forms.CheckBox()
         Me.groupBox2 = New System.Windows.Forms.GroupBox()
         Me.radioCurrentPage = New System.Windows.Forms.RadioButton()
-        Me.radioPortR0 = New System.Windows.Forms.RadioButton()
-        Me.picturePortR0 = New System.Windows.Forms.PictureBox()
+        Me.radioSomePages = New System.Windows.Forms.RadioButton()
+        Me.pictureUncollated = New System.Windows.Forms.PictureBox()
         Me.groupBox4 = New System.Windows.Forms.GroupBox()
         Me.numericCopies = New System.Windows.Forms.NumericUpDown()
-        Me.picturePortM90 = New System.Windows.Forms.PictureBox()
+        Me.pictureCollated = New System.Windows.Forms.PictureBox()
         Me.comboPrinterName = New System.Windows.Forms.ComboBox()
         Me.label17 = New System.Windows.Forms.Label()
         Me.label18 = New System.Windows.Forms.Label()
@@ -80,16 +80,16 @@ Partial Class PrintDialogForm
         Me.label9 = New System.Windows.Forms.Label()
         Me.label10 = New System.Windows.Forms.Label()
         Me.label11 = New System.Windows.Forms.Label()
-        Me.labelPaper = New System.Windows.Forms.Label()
-        Me.labelPaperSize = New System.Windows.Forms.Label()
-        Me.labelPrintSize = New System.Windows.Forms.Label()
-        Me.labelLocation = New System.Windows.Forms.Label()
+        Me.labelDriver = New System.Windows.Forms.Label()
+        Me.labelComment = New System.Windows.Forms.Label()
+        Me.labelPort = New System.Windows.Forms.Label()
+        Me.labelStatus = New System.Windows.Forms.Label()
         Me.buttonCancel = New System.Windows.Forms.Button()
         Me.groupBox2.SuspendLayout()
-        CType(Me.picturePortR0, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.pictureUncollated, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.groupBox4.SuspendLayout()
         CType(Me.numericCopies, System.ComponentModel.ISupportInitialize).BeginInit()
-        CType(Me.picturePortM90, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.pictureCollated, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.groupBox3.SuspendLayout()
         Me.SuspendLayout()
         '
@@ -199,7 +199,7 @@ Partial Class PrintDialogForm
         Me.groupBox2.Controls.Add(Me.textFromPage)
         Me.groupBox2.Controls.Add(Me.radioAllPages)
         Me.groupBox2.Controls.Add(Me.label5)
-        Me.groupBox2.Controls.Add(Me.radioPortR0)
+        Me.groupBox2.Controls.Add(Me.radioSomePages)
         Me.groupBox2.FlatStyle = System.Windows.Forms.FlatStyle.System
         Me.groupBox2.Location = New System.Drawing.Point(15, 140)
         Me.groupBox2.Name = "groupBox2"
@@ -217,31 +217,31 @@ Partial Class PrintDialogForm
         Me.radioCurrentPage.TabIndex = 8
         Me.radioCurrentPage.Text = "Current page"
         '
-        'radioPortR0
+        'radioSomePages
         '
-        Me.radioPortR0.FlatStyle = System.Windows.Forms.FlatStyle.System
-        Me.radioPortR0.Location = New System.Drawing.Point(20, 50)
-        Me.radioPortR0.Name = "radioPortR0"
-        Me.radioPortR0.Size = New System.Drawing.Size(100, 16)
-        Me.radioPortR0.TabIndex = 1
-        Me.radioPortR0.Text = "Pages"
+        Me.radioSomePages.FlatStyle = System.Windows.Forms.FlatStyle.System
+        Me.radioSomePages.Location = New System.Drawing.Point(20, 50)
+        Me.radioSomePages.Name = "radioSomePages"
+        Me.radioSomePages.Size = New System.Drawing.Size(100, 16)
+        Me.radioSomePages.TabIndex = 1
+        Me.radioSomePages.Text = "Pages"
         '
-        'picturePortR0
+        'pictureUncollated
         '
-        Me.picturePortR0.Image = CType(resources.GetObject("picturePortR0.Image"), System.Drawing.Image)
-        Me.picturePortR0.Location = New System.Drawing.Point(40, 70)
-        Me.picturePortR0.Name = "picturePortR0"
-        Me.picturePortR0.Size = New System.Drawing.Size(100, 38)
-        Me.picturePortR0.TabIndex = 5
-        Me.picturePortR0.TabStop = False
+        Me.pictureUncollated.Image = CType(resources.GetObject("pictureUncollated.Image"), System.Drawing.Image)
+        Me.pictureUncollated.Location = New System.Drawing.Point(40, 70)
+        Me.pictureUncollated.Name = "pictureUncollated"
+        Me.pictureUncollated.Size = New System.Drawing.Size(100, 38)
+        Me.pictureUncollated.TabIndex = 5
+        Me.pictureUncollated.TabStop = False
         '
         'groupBox4
         '
-        Me.groupBox4.Controls.Add(Me.picturePortR0)
+        Me.groupBox4.Controls.Add(Me.pictureUncollated)
         Me.groupBox4.Controls.Add(Me.numericCopies)
         Me.groupBox4.Controls.Add(Me.label4)
         Me.groupBox4.Controls.Add(Me.checkCollate)
-        Me.groupBox4.Controls.Add(Me.picturePortM90)
+        Me.groupBox4.Controls.Add(Me.pictureCollated)
         Me.groupBox4.FlatStyle = System.Windows.Forms.FlatStyle.System
         Me.groupBox4.Location = New System.Drawing.Point(290, 140)
         Me.groupBox4.Name = "groupBox4"
@@ -261,15 +261,15 @@ Partial Class PrintDialogForm
         Me.numericCopies.TabIndex = 1
         Me.numericCopies.Value = New Decimal(New Integer() {1, 0, 0, 0})
         '
-        'picturePortM90
+        'pictureCollated
         '
-        Me.picturePortM90.Image = CType(resources.GetObject("picturePortM90.Image"), System.Drawing.Image)
-        Me.picturePortM90.Location = New System.Drawing.Point(40, 70)
-        Me.picturePortM90.Name = "picturePortM90"
-        Me.picturePortM90.Size = New System.Drawing.Size(100, 38)
-        Me.picturePortM90.TabIndex = 5
-        Me.picturePortM90.TabStop = False
-        Me.picturePortM90.Visible = False
+        Me.pictureCollated.Image = CType(resources.GetObject("pictureCollated.Image"), System.Drawing.Image)
+        Me.pictureCollated.Location = New System.Drawing.Point(40, 70)
+        Me.pictureCollated.Name = "pictureCollated"
+        Me.pictureCollated.Size = New System.Drawing.Size(100, 38)
+        Me.pictureCollated.TabIndex = 5
+        Me.pictureCollated.TabStop = False
+        Me.pictureCollated.Visible = False
         '
         'comboPrinterName
         '
@@ -305,10 +305,10 @@ Partial Class PrintDialogForm
         Me.groupBox3.Controls.Add(Me.label9)
         Me.groupBox3.Controls.Add(Me.label10)
         Me.groupBox3.Controls.Add(Me.label11)
-        Me.groupBox3.Controls.Add(Me.labelPaper)
-        Me.groupBox3.Controls.Add(Me.labelPaperSize)
-        Me.groupBox3.Controls.Add(Me.labelPrintSize)
-        Me.groupBox3.Controls.Add(Me.labelLocation)
+        Me.groupBox3.Controls.Add(Me.labelDriver)
+        Me.groupBox3.Controls.Add(Me.labelComment)
+        Me.groupBox3.Controls.Add(Me.labelPort)
+        Me.groupBox3.Controls.Add(Me.labelStatus)
         Me.groupBox3.FlatStyle = System.Windows.Forms.FlatStyle.System
         Me.groupBox3.Location = New System.Drawing.Point(15, 10)
         Me.groupBox3.Name = "groupBox3"
@@ -359,33 +359,33 @@ Partial Class PrintDialogForm
         Me.label11.TabIndex = 8
         Me.label11.Text = ""
         '
-        'labelPaper
+        'labelDriver
         '
-        Me.labelPaper.Location = New System.Drawing.Point(95, 63)
-        Me.labelPaper.Name = "labelPaper"
-        Me.labelPaper.Size = New System.Drawing.Size(355, 14)
-        Me.labelPaper.TabIndex = 5
+        Me.labelDriver.Location = New System.Drawing.Point(95, 63)
+        Me.labelDriver.Name = "labelDriver"
+        Me.labelDriver.Size = New System.Drawing.Size(355, 14)
+        Me.labelDriver.TabIndex = 5
         '
-        'labelPaperSize
+        'labelComment
         '
-        Me.labelPaperSize.Location = New System.Drawing.Point(95, 93)
-        Me.labelPaperSize.Name = "labelPaperSize"
-        Me.labelPaperSize.Size = New System.Drawing.Size(245, 14)
-        Me.labelPaperSize.TabIndex = 9
+        Me.labelComment.Location = New System.Drawing.Point(95, 93)
+        Me.labelComment.Name = "labelComment"
+        Me.labelComment.Size = New System.Drawing.Size(245, 14)
+        Me.labelComment.TabIndex = 9
         '
-        'labelPrintSize
+        'labelPort
         '
-        Me.labelPrintSize.Location = New System.Drawing.Point(95, 78)
-        Me.labelPrintSize.Name = "labelPrintSize"
-        Me.labelPrintSize.Size = New System.Drawing.Size(355, 14)
-        Me.labelPrintSize.TabIndex = 7
+        Me.labelPort.Location = New System.Drawing.Point(95, 78)
+        Me.labelPort.Name = "labelPort"
+        Me.labelPort.Size = New System.Drawing.Size(355, 14)
+        Me.labelPort.TabIndex = 7
         '
-        'labelLocation
+        'labelStatus
         '
-        Me.labelLocation.Location = New System.Drawing.Point(95, 48)
-        Me.labelLocation.Name = "labelLocation"
-        Me.labelLocation.Size = New System.Drawing.Size(355, 14)
-        Me.labelLocation.TabIndex = 3
+        Me.labelStatus.Location = New System.Drawing.Point(95, 48)
+        Me.labelStatus.Name = "labelStatus"
+        Me.labelStatus.Size = New System.Drawing.Size(355, 14)
+        Me.labelStatus.TabIndex = 3
         '
         'buttonCancel
         '
@@ -418,10 +418,10 @@ Partial Class PrintDialogForm
         Me.Text = "Print setting dialog"
         Me.groupBox2.ResumeLayout(False)
         Me.groupBox2.PerformLayout()
-        CType(Me.picturePortR0, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.pictureUncollated, System.ComponentModel.ISupportInitialize).EndInit()
         Me.groupBox4.ResumeLayout(False)
         CType(Me.numericCopies, System.ComponentModel.ISupportInitialize).EndInit()
-        CType(Me.picturePortM90, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.pictureCollated, System.ComponentModel.ISupportInitialize).EndInit()
         Me.groupBox3.ResumeLayout(False)
         Me.ResumeLayout(False)
 

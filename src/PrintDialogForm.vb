@@ -360,19 +360,16 @@ Public NotInheritable Class PrintDialogForm
             ' Show properties of the specified printer.
             Dim dInfo As PrinterInfo = GetPrinterInfo(settings.PrinterName)
 
-            ' These label names do not match what they show. labelLocation sits beside "Status:"
-            ' and shows the status text. labelPaper shows the driver, labelPrintSize the port and
-            ' labelPaperSize the comment.
-            labelLocation.Text = GetStatusText(dInfo.Status)
-            labelPaper.Text = dInfo.DriverName
-            labelPrintSize.Text = dInfo.PortName
-            labelPaperSize.Text = dInfo.Comment
+            labelStatus.Text = GetStatusText(dInfo.Status)
+            labelDriver.Text = dInfo.DriverName
+            labelPort.Text = dInfo.PortName
+            labelComment.Text = dInfo.Comment
         Catch
             'Ignored.
-            labelLocation.Text = String.Empty
-            labelPaper.Text = String.Empty
-            labelPrintSize.Text = String.Empty
-            labelPaperSize.Text = String.Empty
+            labelStatus.Text = String.Empty
+            labelDriver.Text = String.Empty
+            labelPort.Text = String.Empty
+            labelComment.Text = String.Empty
         End Try
     End Sub 'comboPrinterNames_TextChanged
 
@@ -451,7 +448,7 @@ Public NotInheritable Class PrintDialogForm
         ' The Focused check means that only user typing selects the Pages radio button. Text set
         ' by the constructor or by the radio button handlers leaves the selection alone.
         If textFromPage.Focused Then
-            radioPortR0.Checked = True
+            radioSomePages.Checked = True
         End If
     End Sub 'textFromPage_TextChanged
 
@@ -462,7 +459,7 @@ Public NotInheritable Class PrintDialogForm
     ''' <param name="e">[in] Specifies the event argument.</param>
     Private Sub textToPage_TextChanged(ByVal sender As Object, ByVal e As EventArgs) Handles textToPage.TextChanged
         If textToPage.Focused Then
-            radioPortR0.Checked = True
+            radioSomePages.Checked = True
         End If
     End Sub 'textToPage_TextChanged
 
@@ -489,11 +486,11 @@ Public NotInheritable Class PrintDialogForm
     Private Sub checkCollate_CheckedChanged(ByVal sender As Object, ByVal e As EventArgs) Handles checkCollate.CheckedChanged
         ' Both pictures occupy the same location, so exactly one of them is visible at a time.
         If checkCollate.Checked Then
-            picturePortM90.Visible = True
-            picturePortR0.Visible = False
+            pictureCollated.Visible = True
+            pictureUncollated.Visible = False
         Else
-            picturePortM90.Visible = False
-            picturePortR0.Visible = True
+            pictureCollated.Visible = False
+            pictureUncollated.Visible = True
         End If
     End Sub 'checkCollate_CheckedChanged
 

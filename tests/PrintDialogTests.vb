@@ -18,9 +18,9 @@ Public Class PrintDialogTests
                 Dim names As ComboBox = Find(Of ComboBox)(dialog, "comboPrinterName")
                 printers = names.Items.Cast(Of String)().ToArray()
                 selected = names.Text
-                status = Find(Of Label)(dialog, "labelLocation").Text
-                driver = Find(Of Label)(dialog, "labelPaper").Text
-                port = Find(Of Label)(dialog, "labelPrintSize").Text
+                status = Find(Of Label)(dialog, "labelStatus").Text
+                driver = Find(Of Label)(dialog, "labelDriver").Text
+                port = Find(Of Label)(dialog, "labelPort").Text
                 firstPage = Find(Of TextBox)(dialog, "textFromPage").Text
                 Find(Of Button)(dialog, "buttonCancel").PerformClick()
             End Sub)
@@ -41,7 +41,7 @@ Public Class PrintDialogTests
             OpenDialog(New PrinterSettings(),
                 Sub(dialog)
                     Find(Of ComboBox)(dialog, "comboPrinterName").SelectedIndex = 0
-                    status = Find(Of Label)(dialog, "labelLocation").Text
+                    status = Find(Of Label)(dialog, "labelStatus").Text
                     Find(Of Button)(dialog, "buttonCancel").PerformClick()
                 End Sub)
         Finally
@@ -61,12 +61,12 @@ Public Class PrintDialogTests
         OpenDialog(settings,
             Sub(dialog)
                 Find(Of ComboBox)(dialog, "comboPrinterName").SelectedIndex = 0
-                Find(Of RadioButton)(dialog, "radioPortR0").Checked = True
+                Find(Of RadioButton)(dialog, "radioSomePages").Checked = True
                 Find(Of TextBox)(dialog, "textToPage").Text = "2"
                 Find(Of NumericUpDown)(dialog, "numericCopies").Value = 2
                 collateEnabled = Find(Of CheckBox)(dialog, "checkCollate").Enabled
                 Find(Of CheckBox)(dialog, "checkCollate").Checked = True
-                collatePicture = Find(Of PictureBox)(dialog, "picturePortM90").Visible
+                collatePicture = Find(Of PictureBox)(dialog, "pictureCollated").Visible
                 Find(Of Button)(dialog, "buttonOK").PerformClick()
             End Sub)
         Assert.Equal("Draft", settings.PrinterName)

@@ -25,7 +25,7 @@ Public Class PrintTests
             Sub(dialog)
                 Find(Of TextBox)(dialog, "textFromPage").Text = "2"
                 Find(Of TextBox)(dialog, "textToPage").Text = "3"
-                Find(Of RadioButton)(dialog, "radioPortR0").Checked = True
+                Find(Of RadioButton)(dialog, "radioSomePages").Checked = True
             End Sub, "buttonOK")
         Assert.Equal({2, 3}, printed)
     End Sub
