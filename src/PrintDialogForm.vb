@@ -10,19 +10,18 @@ Public NotInheritable Class PrintDialogForm
 
 
     ''' <summary>
-    ''' init_min_no fills the "to" box and is also the end page used for All pages. init_max_no is
-    ''' used as the current page.
+    ''' init_page_count fills the "to" box and is also the end page used for All pages.
     ''' </summary>
-    Public Sub New(ByVal ps As PrinterSettings, ByVal init_min_no As Integer, ByVal init_max_no As Integer)
+    Public Sub New(ByVal ps As PrinterSettings, ByVal init_page_count As Integer, ByVal init_current_page_no As Integer)
         'Required by Windows Form Designer
         InitializeComponent()
 
         settings = ps
-        minimum_page_no = init_min_no
-        maximum_page_no = init_max_no
+        page_count = init_page_count
+        current_page_no = init_current_page_no
 
         textFromPage.Text = TorvaVo.SR.Common_One()
-        textToPage.Text = init_min_no.ToString()
+        textToPage.Text = init_page_count.ToString()
     End Sub 'New
 
 #Region "Helper classes"
@@ -213,10 +212,10 @@ Public NotInheritable Class PrintDialogForm
         Dim installedPrinters As ArrayList = New ArrayList()
         Dim buffer As StringBuilder
         Dim size As Integer
-        Dim ufind As Integer = 0
+        Dim defaultIndex As Integer = 0
 
         ' With no buffer, the first call only reports the size needed. If there is no default
-        ' printer, the name stays empty and ufind stays 0.
+        ' printer, the name stays empty and defaultIndex stays 0.
         size = 0
         'Get the required size of the buffer.
         GetDefaultPrinter(Nothing, size)
@@ -247,7 +246,7 @@ Public NotInheritable Class PrintDialogForm
             ' The comparison is exact and case-sensitive, so the default printer is preselected
             ' only when its name matches exactly.
             If str = default_name Then
-                ufind = counter
+                defaultIndex = counter
             End If
         Next counter
 
@@ -268,7 +267,7 @@ Public NotInheritable Class PrintDialogForm
             ' parse failure or an out-of-range index is swallowed and leaves nothing selected, so
             ' the info labels stay blank.
             comboPrinterName.SelectedIndex = _
-                Integer.Parse(m_ini.ReadValue(Application.ProductName, "ListBoxPrinterNameIndex", ufind.ToString()))
+                Integer.Parse(m_ini.ReadValue(Application.ProductName, "ListBoxPrinterNameIndex", defaultIndex.ToString()))
         Catch
         End Try
     End Sub 'PrintSettingDialog_Load
@@ -280,7 +279,7 @@ Public NotInheritable Class PrintDialogForm
     ''' <param name="e">[in] (H605144) A CancelEventArgs that contains the event data.</param>
     Private Sub PrintSettingDialog_Closing(ByVal sender As Object, ByVal e As FormClosingEventArgs) Handles MyBase.FormClosing
         Dim sn_FromPage As Integer = 1
-        Dim sn_ToPage As Integer = minimum_page_no
+        Dim sn_ToPage As Integer = page_count
         Dim us_Copies As Short = 1
         Dim bl_wrongData As Boolean = False
 
@@ -349,7 +348,7 @@ Public NotInheritable Class PrintDialogForm
     ''' </summary>
     ''' <param name="sender">[in] Specifies the source an object.</param>
     ''' <param name="e">[in] Specifies the event argument.</param>
-    Private Sub comboPrinterNames_TextChanged(ByVal sender As Object, ByVal e As EventArgs) Handles comboPrinterName.SelectedIndexChanged
+    Private Sub comboPrinterName_SelectedIndexChanged(ByVal sender As Object, ByVal e As EventArgs) Handles comboPrinterName.SelectedIndexChanged
         ' settings is the caller's own PrinterSettings object, so this change reaches the caller
         ' even if the dialog is later cancelled.
         settings.PrinterName = comboPrinterName.Text
@@ -371,7 +370,7 @@ Public NotInheritable Class PrintDialogForm
             labelPort.Text = String.Empty
             labelComment.Text = String.Empty
         End Try
-    End Sub 'comboPrinterNames_TextChanged
+    End Sub 'comboPrinterName_SelectedIndexChanged
 
     ''' <summary>
     ''' Occurs when [Properties] button is pushed.
@@ -422,7 +421,7 @@ Public NotInheritable Class PrintDialogForm
         ' it becomes checked.
         If radioAllPages.Checked Then                   ' All Page(s)
             textFromPage.Text = TorvaVo.SR.Common_One()
-            textToPage.Text = minimum_page_no.ToString()
+            textToPage.Text = page_count.ToString()
         End If
     End Sub 'radioAllPages_CheckedChanged
 
@@ -434,8 +433,8 @@ Public NotInheritable Class PrintDialogForm
     Private Sub radioCurrentPage_CheckedChanged(ByVal sender As Object, ByVal e As EventArgs) Handles radioCurrentPage.CheckedChanged
         If radioCurrentPage.Checked Then
             ' The current page fills both boxes, which gives a one-page range.
-            textFromPage.Text = maximum_page_no.ToString()
-            textToPage.Text = maximum_page_no.ToString()
+            textFromPage.Text = current_page_no.ToString()
+            textToPage.Text = current_page_no.ToString()
         End If
     End Sub 'radioCurrentPage_CheckedChanged
 
@@ -499,7 +498,7 @@ Public NotInheritable Class PrintDialogForm
     ''' The constructor replaces this instance with the caller's object.
     ''' </summary>
     Private settings As PrinterSettings = New PrinterSettings()
-    Private minimum_page_no As Integer
-    Private maximum_page_no As Integer
+    Private page_count As Integer
+    Private current_page_no As Integer
     Private m_ini As IniFile = New IniFile()
 End Class 'PrintDialogForm
