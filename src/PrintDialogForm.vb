@@ -120,8 +120,7 @@ Public NotInheritable Class PrintDialogForm
                 Throw New Win32Exception(Marshal.GetLastWin32Error())
             End If
 
-            Dim printer As PrinterInfo = CType(Marshal.PtrToStructure(pInfo, GetType(PrinterInfo)), PrinterInfo)
-            info = printer
+            info = CType(Marshal.PtrToStructure(pInfo, GetType(PrinterInfo)), PrinterInfo)
         Finally
             ClosePrinter(hPrinter)
             Marshal.FreeHGlobal(pInfo)
@@ -276,7 +275,7 @@ Public NotInheritable Class PrintDialogForm
     ''' Processes a dialog box Closing event.
     ''' </summary>
     ''' <param name="sender">[in] The source of the event.</param>
-    ''' <param name="e">[in] (H605144) A CancelEventArgs that contains the event data.</param>
+    ''' <param name="e">[in] A CancelEventArgs that contains the event data.</param>
     Private Sub PrintSettingDialog_Closing(ByVal sender As Object, ByVal e As FormClosingEventArgs) Handles MyBase.FormClosing
         Dim sn_FromPage As Integer = 1
         Dim sn_ToPage As Integer = page_count
@@ -470,7 +469,7 @@ Public NotInheritable Class PrintDialogForm
     ''' <param name="e">[in] Specifies the event argument.</param>
     Private Sub numericCopies_ValueChanged(ByVal sender As Object, ByVal e As EventArgs) Handles numericCopies.ValueChanged
         ' Collate is only enabled when there is more than one copy.
-        If Decimal.One < numericCopies.Value Then
+        If numericCopies.Value > 1 Then
             checkCollate.Enabled = True
         Else
             checkCollate.Enabled = False
