@@ -6,10 +6,10 @@ Public NotInheritable Class PrintPageEventArgs
 
     ' Internal variables
     Private pageGraphics As System.Drawing.Graphics
+    Private hasMorePagesValue As Boolean
     ''' <summary>
     ''' No range check is made on the page number.
     ''' </summary>
-    Private hasMorePagesValue As Boolean
     Private pageNumberValue As Integer
 
     ' Constructor
